@@ -23,7 +23,11 @@ Public Class Form1
         ' Values are positional, so table1 needs exactly three columns in this order.
         sql = "insert into table1 values('001','mage','hello')"
         Command = New OleDbCommand(sql, ConnStr)
-        Command.ExecuteNonQuery()
+        Try
+            Command.ExecuteNonQuery()
+        Finally
+            ConnStr.Close()
+        End Try
     End Sub
 
 End Class

@@ -1,4 +1,4 @@
-' Stand-in for the Jet OLE DB provider, which exists on Windows only: it hands the SQL on to SQLite.
+' Stand-in for the Windows-only Jet OLE DB provider: it hands the SQL on to SQLite.
 Namespace Global.System.Data.OleDb
 
     Public Class OleDbConnection
@@ -16,6 +16,10 @@ Namespace Global.System.Data.OleDb
         Public Sub Open()
             Connection.Open()
         End Sub
+
+        Public Sub Close()
+            Connection.Close()
+        End Sub
     End Class
 
     Public Class OleDbCommand
@@ -27,7 +31,9 @@ Namespace Global.System.Data.OleDb
         End Sub
 
         Public Function ExecuteNonQuery() As Integer
-            Return Command.ExecuteNonQuery()
+            Using Command
+                Return Command.ExecuteNonQuery()
+            End Using
         End Function
     End Class
 

@@ -1,10 +1,8 @@
 Public Class Form1Test
 
-    Private Shared ReadOnly Folder As String = AppDomain.CurrentDomain.BaseDirectory
-
     Private Shared Function Rows() As Long
         Using Conn = DbProviderFactories.GetFactory("Mono.Data.Sqlite").CreateConnection()
-            Conn.ConnectionString = "Data Source=" + IO.Path.Combine(Folder, "db.mdb")
+            Conn.ConnectionString = "Data Source=db.mdb"
             Conn.Open()
             Dim Cmd = Conn.CreateCommand()
             Cmd.CommandText = "select count(*) from table1 where id = ? and name = ? and message = ?"
@@ -20,7 +18,7 @@ Public Class Form1Test
     <Fact>
     Public Sub LoadInsertsTheRow()
         Dim Before = Rows()
-        Dim Program = Process.Start("mono", """" + IO.Path.Combine(Folder, "WindowsApplication11.exe") + """")
+        Dim Program = Process.Start("mono", "WindowsApplication11.exe")
         Dim Until = Now.AddSeconds(60)
         Do While Rows() = Before AndAlso Now < Until
             Threading.Thread.Sleep(500)
