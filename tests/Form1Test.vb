@@ -1,10 +1,9 @@
 Public Class Form1Test
 
     Private Shared Function Rows() As Long
-        Using Conn = DbProviderFactories.GetFactory("Mono.Data.Sqlite").CreateConnection()
+        Using Conn = DbProviderFactories.GetFactory("Mono.Data.Sqlite").CreateConnection(), Cmd = Conn.CreateCommand()
             Conn.ConnectionString = "Data Source=db.mdb"
             Conn.Open()
-            Dim Cmd = Conn.CreateCommand()
             Cmd.CommandText = "select count(*) from table1 where id = ? and name = ? and message = ?"
             For Each Value In {"001", "mage", "hello"}
                 Dim Param = Cmd.CreateParameter()
